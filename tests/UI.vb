@@ -6,12 +6,13 @@ Imports System.Threading
 ''' that made them, and answers the modal forms and message boxes a job opens, from a timer that
 ''' finds them in Application.OpenForms.
 ''' </summary>
-Public Module UI
+Module UI
     Private objQueue As New BlockingCollection(Of Action)
     Private objThread As Thread
-    Private objAnswers As New Queue(Of Func(Of Form, Boolean))
+    Private objAnswers As New Queue(Of Tuple(Of Func(Of Form, Boolean), Action(Of Form)))
     Private objHandled As New HashSet(Of Form)
     Private tmrAnswer As System.Windows.Forms.Timer
+    Private exAnswer As Exception
 
     ''' <summary>The texts of the message boxes answered during the test.</summary>
     Public Messages As New List(Of String)
@@ -38,9 +39,10 @@ Public Module UI
                          Try
                              Fresh()
                              act()
+                             If exAnswer IsNot Nothing Then Throw exAnswer
                              Assert.Empty(objAnswers)
                          Catch ex As Exception
-                             exFailed = ex
+                             exFailed = If(exAnswer, ex)
                          Finally
                              objAnswers.Clear()
                              For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
@@ -63,6 +65,7 @@ Public Module UI
             tmrAnswer.Start()
         End If
         Messages.Clear()
+        exAnswer = Nothing
         objProtocol = New clsProtocol
         DataFolder = IO.Path.Combine(IO.Path.GetTempPath(), "telescopio-" & Guid.NewGuid.ToString("N"))
         IO.File.WriteAllText(G_AppPath & "/data/settings.ini", "[GENERAL]" & vbCrLf & "DataFolder=" & DataFolder & vbCrLf)
@@ -78,9 +81,20 @@ Public Module UI
     Private Sub tmrAnswer_Tick(ByVal sender As Object, ByVal e As EventArgs)
         If objAnswers.Count = 0 Then Exit Sub
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If frm.Visible AndAlso objHandled.Contains(frm) = False AndAlso objAnswers.Peek()(frm) Then
+            If frm.Visible AndAlso objHandled.Contains(frm) = False AndAlso objAnswers.Peek().Item1(frm) Then
                 objHandled.Add(frm)
-                objAnswers.Dequeue()
+                Dim actAnswer As Action(Of Form) = objAnswers.Dequeue().Item2
+                ' Posted, so that the timer is free to answer a form that the answer opens
+                frm.BeginInvoke(Sub()
+                                    Try
+                                        actAnswer(frm)
+                                    Catch ex As Exception
+                                        ' The test fails with it; the form is closed so that the job can end
+                                        If exAnswer Is Nothing Then exAnswer = ex
+                                        objAnswers.Clear()
+                                        frm.Close()
+                                    End Try
+                                End Sub)
                 Exit For
             End If
         Next
@@ -88,32 +102,36 @@ Public Module UI
 
     ''' <summary>Answers the next form of type T with act.</summary>
     Public Sub Answer(Of T As Form)(ByVal act As Action(Of T))
-        objAnswers.Enqueue(Function(frm As Form)
-                               If TypeOf frm IsNot T Then Return False
-                               act(DirectCast(frm, T))
-                               Return True
-                           End Function)
+        objAnswers.Enqueue(Tuple.Create(Of Func(Of Form, Boolean), Action(Of Form))(Function(frm) TypeOf frm Is T, Sub(frm) act(DirectCast(frm, T))))
     End Sub
 
     ''' <summary>Answers the next message box with its button strButton and keeps its text.</summary>
     Public Sub AnswerMsgBox(ByVal strButton As String)
-        objAnswers.Enqueue(Function(frm As Form)
-                               If frm.GetType.Name <> "MessageBoxForm" Then Return False
-                               For Each btn As Button In Field(frm, "buttons")
-                                   If btn IsNot Nothing AndAlso btn.Text.Replace("&", "") = strButton Then
-                                       Messages.Add(Field(frm, "msgbox_text"))
-                                       btn.PerformClick()
-                                   End If
-                               Next
-                               Return True
-                           End Function)
+        objAnswers.Enqueue(Tuple.Create(Of Func(Of Form, Boolean), Action(Of Form))(
+                           Function(frm) frm.GetType.Name = "MessageBoxForm",
+                           Sub(frm)
+                               Messages.Add(Field(frm, "msgbox_text"))
+                               DirectCast(Field(frm, "buttons"), Button()).First(Function(btn) btn IsNot Nothing AndAlso btn.Text.Replace("&", "") = strButton).PerformClick()
+                           End Sub))
     End Sub
 
     Private Function Field(ByVal frm As Form, ByVal strName As String) As Object
         Return frm.GetType.GetField(strName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm)
     End Function
 
-    Public Sub Click(ByVal ctl As Object)
-        ctl.PerformClick()
+    ''' <summary>The default instances of the program's forms, as the program reaches them.</summary>
+    Public ReadOnly Property Program As Telescopio.My.MyProject.MyForms
+        Get
+            Return Telescopio.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>Writes a file into the data folder of the test.</summary>
+    Public Sub WriteData(ByVal strFile As String, ByVal ParamArray arrLines As String())
+        IO.File.WriteAllLines(IO.Path.Combine(DataFolder, strFile), arrLines)
     End Sub
+
+    Public Function ReadData(ByVal strFile As String) As String
+        Return IO.File.ReadAllText(IO.Path.Combine(DataFolder, strFile))
+    End Function
 End Module
