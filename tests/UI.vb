@@ -115,8 +115,24 @@ Module UI
                            End Sub))
     End Sub
 
-    Private Function Field(ByVal frm As Form, ByVal strName As String) As Object
-        Return frm.GetType.GetField(strName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm)
+    ''' <summary>Answers the next save dialog with the file name strFile.</summary>
+    Public Sub AnswerSaveDialog(ByVal strFile As String)
+        objAnswers.Enqueue(Tuple.Create(Of Func(Of Form, Boolean), Action(Of Form))(
+                           Function(frm) frm.GetType.Name = "DialogForm",
+                           Sub(frm)
+                               Dim objDialog As Object = Field(frm, "owner")
+                               DirectCast(Field(objDialog, "fileNameComboBox"), ComboBox).Text = strFile
+                               DirectCast(Field(objDialog, "openSaveButton"), Button).PerformClick()
+                           End Sub))
+    End Sub
+
+    ''' <summary>A private field of Mono's dialogs.</summary>
+    Private Function Field(ByVal obj As Object, ByVal strName As String) As Object
+        Dim objType As Type = obj.GetType
+        Do While objType.GetField(strName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) Is Nothing
+            objType = objType.BaseType
+        Loop
+        Return objType.GetField(strName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(obj)
     End Function
 
     ''' <summary>The default instances of the program's forms, as the program reaches them.</summary>
