@@ -62,6 +62,7 @@ Namespace Excel
             Next
 
             Dim objConfiguration As New OpenXml.OpenXmlConfiguration With {
+                .FreezeRowCount = 0,
                 .DynamicColumns = _Worksheet.ColumnWidths.Select(Function(w) New DynamicExcelColumn(w.Key) With {.Width = w.Value}).ToArray()}
             MiniExcel.SaveAs(strFilename, lstRows, printHeader:=False, configuration:=objConfiguration, overwriteFile:=Not _Application.DisplayAlerts)
         End Sub
