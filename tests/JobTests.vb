@@ -24,7 +24,11 @@ Public Class JobTests
     Public Sub Start()
         UI.Run(Sub()
                    Fixture("PC1", "PC2")
-                   IO.Directory.Delete(G_SET_ScriptDirectory, True)
+                   Dim strScriptDirectory As String = G_SET_ScriptDirectory
+                   IO.Directory.Delete(strScriptDirectory, True)
+                   G_SET_Datafolder = Nothing
+                   G_SET_CompositionsDirectory = Nothing
+                   G_SET_DevicelistDirectory = Nothing
                    UI.Answer(Of frmEULA)(Sub(f) f.btnAccept.PerformClick())
                    UI.Answer(Of frmMain)(Sub(f)
                                              Assert.Empty(Application.OpenForms.OfType(Of frmSplash))
@@ -33,7 +37,7 @@ Public Class JobTests
                                              f.Close()
                                          End Sub)
                    modGeneral.Main()
-                   Assert.True(IO.Directory.Exists(G_SET_ScriptDirectory))
+                   Assert.True(IO.Directory.Exists(strScriptDirectory))
                    Assert.Equal("1", My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\MeltaVia\Telescopio", "EULA", ""))
                End Sub)
     End Sub
