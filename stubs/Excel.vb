@@ -107,10 +107,7 @@ Namespace Excel
             End Set
         End Property
 
-        Public Property ColumnWidth As Double
-            Get
-                Return _Worksheet.ColumnWidths(_Address)
-            End Get
+        Public WriteOnly Property ColumnWidth As Double
             Set(ByVal dblWidth As Double)
                 _Worksheet.ColumnWidths(_Address) = dblWidth
             End Set

@@ -7,11 +7,7 @@ Imports Microsoft.Win32
 Namespace System.Management
 
     Public Enum ImpersonationLevel
-        [Default] = 0
-        Anonymous = 1
-        Identify = 2
         Impersonate = 3
-        [Delegate] = 4
     End Enum
 
     Public Class ConnectionOptions
