@@ -49,8 +49,9 @@ Namespace Excel
 
         ''' <summary>One row a worksheet row, one column a column letter; a file is replaced only without alerts.</summary>
         Public Sub SaveAs(ByVal strFilename As String)
-            Dim lstColumns As List(Of String) = _Worksheet.Cells.Keys.Select(Function(a) a.TrimEnd("0123456789".ToCharArray)).Distinct.OrderBy(Function(c) c.Length).ThenBy(Function(c) c).ToList()
-            Dim intRows As Integer = _Worksheet.Cells.Keys.Select(Function(a) CInt(a.Substring(a.TrimEnd("0123456789".ToCharArray).Length))).DefaultIfEmpty(0).Max()
+            Dim arrDigits As Char() = "0123456789".ToCharArray
+            Dim lstColumns As List(Of String) = _Worksheet.Cells.Keys.Select(Function(a) a.TrimEnd(arrDigits)).Distinct.OrderBy(Function(c) c.Length).ThenBy(Function(c) c).ToList()
+            Dim intRows As Integer = _Worksheet.Cells.Keys.Select(Function(a) CInt(a.Substring(a.IndexOfAny(arrDigits)))).DefaultIfEmpty(0).Max()
 
             Dim lstRows As New List(Of Dictionary(Of String, Object))
             For intRow As Integer = 1 To intRows

@@ -70,10 +70,8 @@ Module UI
         DataFolder = IO.Path.Combine(IO.Path.GetTempPath(), "telescopio-" & Guid.NewGuid.ToString("N"))
         IO.File.WriteAllText(G_AppPath & "/data/settings.ini", "[GENERAL]" & vbCrLf & "DataFolder=" & DataFolder & vbCrLf)
         G_SET_Datafolder = DataFolder
+        IO.Directory.CreateDirectory(DataFolder)
         WriteSettings()
-        IO.Directory.CreateDirectory(G_SET_CompositionsDirectory)
-        IO.Directory.CreateDirectory(G_SET_ScriptDirectory)
-        IO.Directory.CreateDirectory(G_SET_DevicelistDirectory)
         G_SET_ListAutoSort = ""
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\MeltaVia", False)
     End Sub
