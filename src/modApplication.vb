@@ -471,7 +471,6 @@ Module modApplication
                 Else
                     objConnection.Username = strUsername
                 End If
-                objConnection.Username = strUsername
 
                 objConnection.Password = strPassword
 
@@ -495,7 +494,7 @@ Module modApplication
                         ' WMI rejects explicit user credentials on a local connection, so the
                         ' local machine is queried under the current user and only remote machines
                         ' get the stored credentials.
-                        If strDeviceName = System.Environment.MachineName.ToString Then
+                        If String.Equals(strDeviceName, System.Environment.MachineName, StringComparison.OrdinalIgnoreCase) Then
                             objScope = New Management.ManagementScope("\\" & strDeviceName & "\root\cimv2")
                         Else
                             objScope = New Management.ManagementScope("\\" & strDeviceName & "\root\cimv2", objConnection)
@@ -510,11 +509,11 @@ Module modApplication
                         Try
                             Dim objInParams As Management.ManagementBaseObject = objClass.GetMethodParameters("GetStringValue")
 
-                            ' Only HKEY_LOCAL_MACHINE fills the input parameters here; the other
-                            ' RegHive members are not mapped in this Select.
+                            ' Each hive name of a RegHive member fills the input parameters with
+                            ' that member's handle.
                             Select Case strHive
-                                Case "HKEY_LOCAL_MACHINE"
-                                    objInParams("hDefKey") = RegHive.HKEY_LOCAL_MACHINE
+                                Case "HKEY_CLASSES_ROOT", "HKEY_CURRENT_USER", "HKEY_LOCAL_MACHINE", "HKEY_USERS", "HKEY_CURRENT_CONFIG"
+                                    objInParams("hDefKey") = [Enum].Parse(GetType(RegHive), strHive)
                                     objInParams("sSubKeyName") = strKey
                                     objInParams("sValueName") = strValue
                             End Select
@@ -605,6 +604,7 @@ Module modApplication
 
     Sub ExportINI2Excel(strINIFile As String)
         Dim objSaveDialog As New SaveFileDialog
+        Dim objExcel As Object = Nothing
         Try
             With objSaveDialog
                 .Filter = "Excel File|*.xlsx"
@@ -619,7 +619,7 @@ Module modApplication
 
                     ' Excel is late-bound through COM, so this needs Excel installed and fails at
                     ' run time, not at build time, if it is missing.
-                    Dim objExcel As Object = CreateObject("Excel.Application")
+                    objExcel = CreateObject("Excel.Application")
                     Dim xlWB As Object = objExcel.Workbooks.Add
                     Dim xlWS As Object = xlWB.Worksheets(1)
 
@@ -630,9 +630,9 @@ Module modApplication
                     Dim strLines() As String = System.IO.File.ReadAllLines(strINIFile)
                     For Each strLine In strLines
                         If strLine.Contains("=") Then
-                            ' Column A gets the text before the first "=" and column C the text
-                            ' between the first and second "=".
-                            Dim strSplitLineArray As String() = strLine.Split("="c)
+                            ' Column A gets the text before the first "=" and column C all the
+                            ' text after it.
+                            Dim strSplitLineArray As String() = strLine.Split({"="c}, 2)
                             Dim strLeft As String = strSplitLineArray(0)
                             Dim strRight As String = strSplitLineArray(1)
 
@@ -665,6 +665,8 @@ Module modApplication
             objProtocol.ErrorLog(ex.Message, CallingFunctionName(), True)
 
         Finally
+            ' An export that failed before its Quit still ends the hidden Excel.
+            If objExcel IsNot Nothing Then objExcel.Quit()
             Cursor.Current = Cursors.Default
         End Try
     End Sub

@@ -14,6 +14,7 @@ Module modRegistryMirror
                     Try
                         objNewRegKey = objRegKey.OpenSubKey(subKey)
                         objTreeNode.Nodes.Add(GetRegistryNodes(objNewRegKey))
+                        objNewRegKey.Close()
                     Catch ex As Exception
                     End Try
                 Next

@@ -7,7 +7,7 @@ Public Class ExportTests
     Public Sub ExportWritesTheResultLines()
         UI.Run(Sub()
                    JobTests.Fixture("localhost")
-                   WriteData("result.ini", "[HEADER]", "ScriptName=Version", "[RETURN]", "localhost=1.2.3", "PC9=Offline")
+                   WriteData("result.ini", "[HEADER]", "ScriptName=Version", "[RETURN]", "localhost=1.2.3", "PC8=a=b", "PC9=Offline")
                    Program.frmMain.Show()
                    Program.frmMain.cboCompositions.Text = "Inventory"
                    Assert.True(Program.frmMain.btnExport.Enabled)
@@ -17,7 +17,7 @@ Public Class ExportTests
                    Assert.Equal("Export finished.", UI.Messages(0))
 
                    Dim lstRows As List(Of String) = MiniExcelLibs.MiniExcel.Query(DataFolder & "/result.xlsx").Cast(Of IDictionary(Of String, Object)).Select(Function(r) String.Join("|", r.Values)).ToList()
-                   Assert.Equal({"||", "ScriptName|=|Version", "||", "localhost|=|1.2.3", "PC9|=|Offline"}, lstRows)
+                   Assert.Equal({"||", "ScriptName|=|Version", "||", "localhost|=|1.2.3", "PC8|=|a=b", "PC9|=|Offline"}, lstRows)
                End Sub)
     End Sub
 

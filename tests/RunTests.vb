@@ -34,6 +34,18 @@ Public Class RunTests
     End Sub
 
     <Fact>
+    Public Sub AScriptReadsTheHiveItNames()
+        UI.Run(Sub()
+                   JobTests.Fixture("localhost")
+                   Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\TelescopioTest").SetValue("Version", "4.5.6")
+                   WriteData("scripts/Version.dmsc", "[CONFIG]", "Type=Registry", "Reg_Hive=HKEY_CURRENT_USER", "Reg_Key=Software\TelescopioTest", "Reg_Value=Version")
+                   UI.AnswerMsgBox("Yes")
+                   UI.AnswerMsgBox("No")
+                   Assert.Equal("4.5.6", RunInventory().GetString("RETURN", "localhost", ""))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CredentialsAreRefusedForOtherDevices()
         UI.Run(Sub()
                    JobTests.Fixture(Environment.MachineName, "localhost")
