@@ -40,7 +40,7 @@ Partial Class frmScript_Edit
         Me.chkRegistryKey_x86 = New System.Windows.Forms.CheckBox()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.tabGeneral = New System.Windows.Forms.TabPage()
-        Me.grpDataTape = New System.Windows.Forms.GroupBox()
+        Me.grpDataType = New System.Windows.Forms.GroupBox()
         Me.Label9 = New System.Windows.Forms.Label()
         Me.optType_File = New System.Windows.Forms.RadioButton()
         Me.optType_Registry = New System.Windows.Forms.RadioButton()
@@ -54,7 +54,7 @@ Partial Class frmScript_Edit
         Me.GroupBox1.SuspendLayout()
         Me.TabControl1.SuspendLayout()
         Me.tabGeneral.SuspendLayout()
-        Me.grpDataTape.SuspendLayout()
+        Me.grpDataType.SuspendLayout()
         Me.tabRequest_Registry.SuspendLayout()
         Me.tabRequest_File.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
@@ -238,7 +238,7 @@ Partial Class frmScript_Edit
         '
         'tabGeneral
         '
-        Me.tabGeneral.Controls.Add(Me.grpDataTape)
+        Me.tabGeneral.Controls.Add(Me.grpDataType)
         Me.tabGeneral.Location = New System.Drawing.Point(4, 25)
         Me.tabGeneral.Name = "tabGeneral"
         Me.tabGeneral.Padding = New System.Windows.Forms.Padding(3)
@@ -247,18 +247,18 @@ Partial Class frmScript_Edit
         Me.tabGeneral.Text = "General"
         Me.tabGeneral.UseVisualStyleBackColor = True
         '
-        'grpDataTape
+        'grpDataType
         '
-        Me.grpDataTape.Controls.Add(Me.Label9)
-        Me.grpDataTape.Controls.Add(Me.optType_File)
-        Me.grpDataTape.Controls.Add(Me.optType_Registry)
-        Me.grpDataTape.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(100, Byte), Integer), CType(CType(170, Byte), Integer))
-        Me.grpDataTape.Location = New System.Drawing.Point(6, 6)
-        Me.grpDataTape.Name = "grpDataTape"
-        Me.grpDataTape.Size = New System.Drawing.Size(639, 266)
-        Me.grpDataTape.TabIndex = 229
-        Me.grpDataTape.TabStop = False
-        Me.grpDataTape.Text = "Data Type"
+        Me.grpDataType.Controls.Add(Me.Label9)
+        Me.grpDataType.Controls.Add(Me.optType_File)
+        Me.grpDataType.Controls.Add(Me.optType_Registry)
+        Me.grpDataType.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(100, Byte), Integer), CType(CType(170, Byte), Integer))
+        Me.grpDataType.Location = New System.Drawing.Point(6, 6)
+        Me.grpDataType.Name = "grpDataType"
+        Me.grpDataType.Size = New System.Drawing.Size(639, 266)
+        Me.grpDataType.TabIndex = 229
+        Me.grpDataType.TabStop = False
+        Me.grpDataType.Text = "Data Type"
         '
         'Label9
         '
@@ -375,8 +375,8 @@ Partial Class frmScript_Edit
         Me.GroupBox1.PerformLayout()
         Me.TabControl1.ResumeLayout(False)
         Me.tabGeneral.ResumeLayout(False)
-        Me.grpDataTape.ResumeLayout(False)
-        Me.grpDataTape.PerformLayout()
+        Me.grpDataType.ResumeLayout(False)
+        Me.grpDataType.PerformLayout()
         Me.tabRequest_Registry.ResumeLayout(False)
         Me.tabRequest_File.ResumeLayout(False)
         Me.GroupBox2.ResumeLayout(False)
@@ -408,7 +408,7 @@ Partial Class frmScript_Edit
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
-    Friend WithEvents grpDataTape As System.Windows.Forms.GroupBox
+    Friend WithEvents grpDataType As System.Windows.Forms.GroupBox
     Friend WithEvents btnBrowse_Registry As System.Windows.Forms.Button
     Friend WithEvents lbl_Title As System.Windows.Forms.Label
 End Class

@@ -82,9 +82,9 @@ Module modApplication
         End Try
     End Sub
 
-    Sub DeleteComposition(strCompositiontName As String)
+    Sub DeleteComposition(strCompositionName As String)
         Try
-            Dim strFilePath As String = G_SET_CompositionsDirectory & "\" & strCompositiontName & ".dmco"
+            Dim strFilePath As String = G_SET_CompositionsDirectory & "\" & strCompositionName & ".dmco"
             ' The user is asked before the file is checked, so a missing file is reported only
             ' after a Yes.
             If MsgBox("Would you like to delete the selected Composition-File now?", vbQuestion + vbYesNo, G_AppName) = vbYes Then
