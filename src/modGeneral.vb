@@ -154,14 +154,14 @@ Module modGeneral
 
     Private Function IsAppAlreadyRunning() As Boolean
         Dim bIsAlreadyRunning As Boolean = False
-        Dim strAppProcessName As String = System.Diagnostics.Process.GetCurrentProcess.ProcessName.ToString
+        Dim strAppProcessName As String = System.Diagnostics.Process.GetCurrentProcess.ProcessName
 
         Try
             ' Check if process is already running
             Dim intCount As Integer = 0
             Dim objCurrentProcesses() As Process = Process.GetProcessesByName(strAppProcessName)
             For Each objProcess As Process In objCurrentProcesses
-                If strAppProcessName = objProcess.ProcessName.ToString Then
+                If strAppProcessName = objProcess.ProcessName Then
                     intCount += 1
                 End If
                 If intCount > 1 Then ' because the process counts itself

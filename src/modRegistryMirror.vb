@@ -33,12 +33,12 @@ Module modRegistryMirror
                 Case "HKCU"
                     arrValueNames = Registry.CurrentUser.OpenSubKey(strKey, False).GetValueNames()
                     For i As Integer = 0 To arrValueNames.Count - 1
-                        objListbox.Items.Add(arrValueNames(i).ToString)
+                        objListbox.Items.Add(arrValueNames(i))
                     Next
                 Case "HKLM"
                     arrValueNames = Registry.LocalMachine.OpenSubKey(strKey, False).GetValueNames()
                     For i As Integer = 0 To arrValueNames.Count - 1
-                        objListbox.Items.Add(arrValueNames(i).ToString)
+                        objListbox.Items.Add(arrValueNames(i))
                     Next
             End Select
         Catch ex As Exception

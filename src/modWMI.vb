@@ -22,7 +22,7 @@ Module modWMI
         Dim strQueryResult As String = ""
 
         Try
-            If strComputer = Environment.MachineName.ToString Then
+            If strComputer = Environment.MachineName Then
                 objWMIScope = New ManagementScope("\\" & strComputer & "\root\cimv2")
             Else
                 If arrCredentials Is Nothing = False Then
